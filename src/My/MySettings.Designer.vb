@@ -43,4 +43,13 @@ Namespace My
             End Get
         End Property
     End Class
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module MySettingsProperty
+        Friend ReadOnly Property Settings() As Global.Grouper_Configuration_Utility.My.MySettings
+            Get
+                Return Global.Grouper_Configuration_Utility.My.MySettings.Default
+            End Get
+        End Property
+    End Module
 End Namespace
