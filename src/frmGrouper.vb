@@ -670,7 +670,8 @@ ReportErr:
     ''' Checks only the State list: every date parses, none is before 01/01/1998, each begin is
     ''' before its end, some row begins on 01/01/1998 and some ends on 12/31/9999, ranges do not
     ''' overlap, each end except 12/31/9999 is followed by a begin on the next day, and 53 group
-    ''' rows begin no earlier than 01/01/2006. Returns True only when no message was collected.
+    ''' rows begin no earlier than 01/01/2006. Returns True only when no message was collected and,
+    ''' where changes were made, the question to save was answered Yes.
     ''' </summary>
     Function Save_Check(Optional ByRef notCancel As Boolean = False) As Boolean
         Dim re_date() As String = Nothing
@@ -828,7 +829,7 @@ ReportErr:
             If ChangesMade Then
                 If MsgBox("Save changes to the grouper options currently displayed?", _
                    MsgBoxStyle.Question Or MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then
-                    Exit Function
+                    Save_Check = False
                 End If
             End If
         End If
