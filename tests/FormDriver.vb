@@ -8,6 +8,8 @@ Imports Mono.Data.Sqlite
 ' Drives frmGrouper as a user would: the form shown, its controls found by name, its dialogs answered.
 Friend Module FormDriver
     Friend ReadOnly Database As String = Path.Combine(Application.StartupPath, "rugs.mdb")
+    Friend Const Defaults As String = "SELECT * FROM default_rugs ORDER BY rug_type, begin_date"
+    Friend Const Actives As String = "SELECT * FROM active_rugs ORDER BY rug_type, begin_date"
 
     ' Shows a new frmGrouper over a fresh rugs.mdb, made from the shipped SQL by the build, after
     ' running the given statement on it.

@@ -1,7 +1,4 @@
 Public Class JobTests
-    Private Const Defaults As String = "SELECT * FROM default_rugs ORDER BY rug_type, begin_date"
-    Private Const Actives As String = "SELECT * FROM active_rugs ORDER BY rug_type, begin_date"
-
     <Fact>
     Public Sub StartLoadsBothLists()
         Dim form = OpenForm()

@@ -1,7 +1,5 @@
 ' The rules of Save_Check and of the calculation method codes, through Validate and Save.
 Public Class RuleTests
-    Private Const Actives As String = "SELECT * FROM active_rugs ORDER BY rug_type, begin_date"
-
     <Theory>
     <InlineData(1, "13/45/2002", "12/31/2005", Nothing, "Invalid begin date:  13/45/2002")>
     <InlineData(0, "01/01/1997", "12/31/1997", Nothing, "A begin date (01/01/1997) cannot be before 01/01/1998.|An end date (12/31/1997) cannot be before 01/01/1998.|There must be a grouper specified for a begin date of 01/01/1998.")>
