@@ -48,10 +48,10 @@ Public Class frmGrouper
     End Function
 
     ''' <summary>
-    ''' Runs one statement that returns no rows, on a fresh connection. Failure is reported only
-    ''' through a message box; nothing is returned to the caller.
+    ''' Runs one statement that returns no rows, on a fresh connection. Failure is reported through
+    ''' a message box and returns False.
     ''' </summary>
-    Sub TransactionExecute(ByVal theconnect As String, ByVal theSQL As String)
+    Function TransactionExecute(ByVal theconnect As String, ByVal theSQL As String) As Boolean
         'Used for methods with no output.  Executes database updates, appends, deletes,
         'and creates.
         Dim theSQLstring As String
@@ -73,7 +73,8 @@ Public Class frmGrouper
 
         theconn.Close()
         thecommand.Dispose()
-        Exit Sub
+        TransactionExecute = True
+        Exit Function
 
 ReportErr:
         If ShowErrors Then
@@ -85,7 +86,7 @@ ReportErr:
         End If
         theconn.Close()
         thecommand.Dispose()
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Reloads the Medicare list from active_rugs; a Nothing or empty locSQL uses the default query
@@ -574,9 +575,10 @@ ReportErr:
 
     ''' <summary>
     ''' At least one State row must remain. After removal the first row is selected so the editors
-    ''' show a row still in the list.
+    ''' show a row still in the list. With nothing selected, nothing is removed.
     ''' </summary>
     Private Sub btnDelState_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelState.Click
+        If lvState.SelectedItems.Count = 0 Then Exit Sub
         If lvState.Items.Count > 1 Then
             lvState.SelectedItems.Item(0).Remove()
             lvState.Items.Item(0).Selected = True
@@ -841,8 +843,8 @@ lbl_error:
     ''' <summary>
     ''' Deletes every active_rugs row, then inserts either the two lists or a copy of default_rugs.
     ''' Each statement runs on its own connection with no transaction, so a failure partway leaves
-    ''' the table with only the rows written so far. Failures surface only as TransactionExecute
-    ''' messages; the result is True on both paths.
+    ''' the table with only the rows written so far. The first failed statement ends the update
+    ''' and returns False.
     ''' </summary>
     Private Function UpdateRUGsDB(ByVal DataSource As String) As Boolean
         'Updates the active RUGS.MDB database with grouper configurations.
@@ -852,7 +854,7 @@ lbl_error:
 
         'First, delete the old records...
         SQLstring = "DELETE FROM active_rugs"
-        TransactionExecute(ModuleRUGSConn, SQLstring)
+        If Not TransactionExecute(ModuleRUGSConn, SQLstring) Then Exit Function
 
         If DataSource = "GRIDS" Then 'Save off the grouper settings in the listviews...
 
@@ -875,7 +877,7 @@ lbl_error:
                 ' Dates are stored as the text shown in the list.
                 SQLstring = SQLstring & "'" & Replace(Trim(lvMedicare.Items(i).SubItems(4).Text), "'", "''") & "',"
                 SQLstring = SQLstring & "'" & Replace(Trim(lvMedicare.Items(i).SubItems(5).Text), "'", "''") & "')"
-                TransactionExecute(ModuleRUGSConn, SQLstring)
+                If Not TransactionExecute(ModuleRUGSConn, SQLstring) Then Exit Function
             Next i
 
             'Now, save the State grouper settings.
@@ -896,7 +898,7 @@ lbl_error:
                 SQLstring = SQLstring & "'" & Replace(Trim(lvState.Items(i).SubItems(3).Text), "'", "''") & "',"
                 SQLstring = SQLstring & "'" & Replace(Trim(lvState.Items(i).SubItems(4).Text), "'", "''") & "',"
                 SQLstring = SQLstring & "'" & Replace(Trim(lvState.Items(i).SubItems(5).Text), "'", "''") & "')"
-                TransactionExecute(ModuleRUGSConn, SQLstring)
+                If Not TransactionExecute(ModuleRUGSConn, SQLstring) Then Exit Function
             Next i
             UpdateRUGsDB = True
         Else
@@ -907,8 +909,7 @@ lbl_error:
                         "FROM default_rugs"
             ' default_rugs must have the same columns; the copy follows the delete above, so the
             ' active table ends up equal to the defaults.
-            TransactionExecute(ModuleRUGSConn, SQLstring)
-            UpdateRUGsDB = True
+            UpdateRUGsDB = TransactionExecute(ModuleRUGSConn, SQLstring)
         End If
     End Function
 

@@ -10,6 +10,8 @@ Friend Module FormDriver
     Friend ReadOnly Database As String = Path.Combine(Application.StartupPath, "rugs.mdb")
     Friend Const Defaults As String = "SELECT * FROM default_rugs ORDER BY rug_type, begin_date"
     Friend Const Actives As String = "SELECT * FROM active_rugs ORDER BY rug_type, begin_date"
+    ' Makes rugs.mdb refuse to write a State row into active_rugs, as a failing statement would.
+    Friend Const Refuse As String = "CREATE TRIGGER refuse BEFORE INSERT ON active_rugs WHEN NEW.rug_type = 'S' BEGIN SELECT RAISE(ABORT, 'refused'); END"
 
     ' Shows a new frmGrouper over a fresh rugs.mdb, made from the shipped SQL by the build, after
     ' running the given statement on it.

@@ -94,6 +94,11 @@ Public Class JobTests
         Assert.Equal(before, Rows(form, "lvState"))
         Assert.Equal(0, list.SelectedIndices(0))
 
+        list.SelectedIndices.Clear()
+        Assert.Empty(Click(form, "btnDelState"))
+        Assert.Equal(3, list.Items.Count)
+
+        list.Items(0).Selected = True
         Click(form, "btnDelState")
         Click(form, "btnDelState")
         Dim said = Click(form, "btnDelState")
@@ -119,6 +124,12 @@ Public Class JobTests
         Assert.Equal(saved, Rows(form, "lvState"))
         Assert.Equal("53 Group|Medicare|C02|01/01/2006|09/30/2010", Rows(form, "lvMedicare")(1))
         Assert.Contains("53 Group|S|N|S04|01/01/2008|12/31/9999", Query(Actives))
+
+        Query(Refuse)
+        said = Click(form, "btnValidate", DialogResult.Yes)
+        Assert.Equal(3, said.Count)
+        Assert.StartsWith("Could not save data INSERT", said(1))
+        Assert.Equal("The RUG settings could not be saved.", said(2))
         form.Dispose()
     End Sub
 
@@ -135,6 +146,10 @@ Public Class JobTests
         Assert.Equal(Query(Defaults), Query(Actives))
         Assert.Equal("Hierarchical", Rows(form, "lvState")(0).Split("|"c)(1))
         Assert.Equal(3, Rows(form, "lvMedicare").Count)
+
+        Query(Refuse)
+        said = Click(form, "btnRestoreDefaults", DialogResult.Yes)
+        Assert.Equal("The default RUG settings could not be restored.", said.Last())
         form.Dispose()
     End Sub
 
