@@ -489,15 +489,15 @@ ReportErr:
             Dim x, y As Integer
 
             cmbCMISetState.Items.Clear()
-            Dim Recordestraj As DataSet
+            Dim theresult As DataSet
             y = 0
-            Recordestraj = OpenRecordset(SQLstring, ModuleRUGSConn)
+            theresult = OpenRecordset(SQLstring, ModuleRUGSConn)
 
-            If Recordestraj.Tables("BASE").Rows.Count > 0 Then
+            If theresult.Tables("BASE").Rows.Count > 0 Then
                 Dim theRow As System.Data.DataRow
                 Dim rowIndex As Integer
-                For rowIndex = 0 To Recordestraj.Tables("BASE").Rows.Count - 1
-                    theRow = Recordestraj.Tables("BASE").Rows(rowIndex)
+                For rowIndex = 0 To theresult.Tables("BASE").Rows.Count - 1
+                    theRow = theresult.Tables("BASE").Rows(rowIndex)
 
                     ' & "" turns a DBNull SETNAME into an empty string before InStr. Substring
                     ' matching lets the radio handlers pass "44" and the row handler pass "44
@@ -523,15 +523,15 @@ ReportErr:
             Dim x, y As Integer
 
             cmbCMISetMedicare.Items.Clear()
-            Dim Recordestraj As DataSet
+            Dim theresult As DataSet
             y = 0
-            Recordestraj = OpenRecordset(SQLstring, ModuleRUGSConn)
+            theresult = OpenRecordset(SQLstring, ModuleRUGSConn)
 
-            If Recordestraj.Tables("BASE").Rows.Count > 0 Then
+            If theresult.Tables("BASE").Rows.Count > 0 Then
                 Dim theRow As System.Data.DataRow
                 Dim rowIndex As Integer
-                For rowIndex = 0 To Recordestraj.Tables("BASE").Rows.Count - 1
-                    theRow = Recordestraj.Tables("BASE").Rows(rowIndex)
+                For rowIndex = 0 To theresult.Tables("BASE").Rows.Count - 1
+                    theRow = theresult.Tables("BASE").Rows(rowIndex)
 
                     ' Medicare sets must also have a SETCODE starting with "C" and a SETDATE whose
                     ' text equals the selected row's begin date text exactly, so both must be
