@@ -155,12 +155,12 @@ ReportErr:
                 theresult.Dispose()
 
                 'add the new items to the listview
-                Dim iString() As System.Windows.Forms.ListViewItem
-                iString = addedItems.ToArray(GetType(System.Windows.Forms.ListViewItem))
-                lvMedicare.Items.AddRange(iString)
+                Dim newItems() As System.Windows.Forms.ListViewItem
+                newItems = addedItems.ToArray(GetType(System.Windows.Forms.ListViewItem))
+                lvMedicare.Items.AddRange(newItems)
 
                 lvMedicare.EndUpdate()
-                iString = Nothing
+                newItems = Nothing
                 addedItems = Nothing
 
                 ' Only reached when at least one row loaded. Selecting it fires
@@ -242,11 +242,11 @@ ReportErr:
 
                 theresult.Dispose()
 
-                Dim iString() As System.Windows.Forms.ListViewItem
-                iString = addedItems.ToArray(GetType(System.Windows.Forms.ListViewItem))
-                lvState.Items.AddRange(iString)
+                Dim newItems() As System.Windows.Forms.ListViewItem
+                newItems = addedItems.ToArray(GetType(System.Windows.Forms.ListViewItem))
+                lvState.Items.AddRange(newItems)
                 lvState.EndUpdate()
-                iString = Nothing
+                newItems = Nothing
                 addedItems = Nothing
                 ' Selecting this row sets the State radio buttons and combo, whose handlers mark
                 ' ChangesMade, so a fresh load already counts as changed.
@@ -456,11 +456,11 @@ ReportErr:
             addedItems.Add(theitem)
             theitem = Nothing
 
-            Dim iString() As System.Windows.Forms.ListViewItem
-            iString = addedItems.ToArray(GetType(System.Windows.Forms.ListViewItem))
-            lvState.Items.AddRange(iString)
+            Dim newItems() As System.Windows.Forms.ListViewItem
+            newItems = addedItems.ToArray(GetType(System.Windows.Forms.ListViewItem))
+            lvState.Items.AddRange(newItems)
             lvState.EndUpdate()
-            iString = Nothing
+            newItems = Nothing
             addedItems = Nothing
 
             ' MultiSelect is off, so this selection replaces the old one and loads the copy into
