@@ -683,7 +683,7 @@ ReportErr:
 
         Dim msg_count As Integer
         Dim i, x As Integer
-        Dim error_message As String = Nothing
+        Dim cell_text As String = Nothing
         Dim locSDate As String = Nothing
         Dim locEDate As String = Nothing
 
@@ -698,24 +698,24 @@ ReportErr:
         'First, validate date entries.
         For i = 0 To lvState.Items.Count - 1
 
-            error_message = lvState.Items(i).SubItems(4).Text
-            If Not IsDate(Trim(error_message)) Then
+            cell_text = lvState.Items(i).SubItems(4).Text
+            If Not IsDate(Trim(cell_text)) Then
                 ' show is filled from index 1; index 0 stays empty, which the display loop relies
                 ' on.
                 msg_count = msg_count + 1
                 ReDim Preserve show(msg_count)
-                show(msg_count) = "Invalid begin date:  " & error_message
+                show(msg_count) = "Invalid begin date:  " & cell_text
             Else
-                locSDate = Trim(error_message)
+                locSDate = Trim(cell_text)
             End If
 
-            error_message = lvState.Items(i).SubItems(5).Text
-            If Not IsDate(Trim(error_message)) Then
+            cell_text = lvState.Items(i).SubItems(5).Text
+            If Not IsDate(Trim(cell_text)) Then
                 msg_count = msg_count + 1
                 ReDim Preserve show(msg_count)
-                show(msg_count) = "Invalid end date:  " & error_message
+                show(msg_count) = "Invalid end date:  " & cell_text
             Else
-                locEDate = Trim(error_message)
+                locEDate = Trim(cell_text)
             End If
 
             If CDate(locSDate) < CDate("01/01/1998") Then
@@ -759,15 +759,15 @@ ReportErr:
         ' convert each date with CDate.
         If msg_count = 0 Then
             For i = 0 To lvState.Items.Count - 1
-                error_message = lvState.Items(i).SubItems(4).Text   'Then check the beginning and ending dates and measure them against included records
+                cell_text = lvState.Items(i).SubItems(4).Text   'Then check the beginning and ending dates and measure them against included records
                 ' re_date and se_date are 1-based: row i is stored at i + 1, and each row is
                 ' compared with all earlier rows x = 1 to i.
                 ReDim Preserve re_date(i + 1)
-                re_date(i + 1) = Trim(error_message)
+                re_date(i + 1) = Trim(cell_text)
 
-                error_message = lvState.Items(i).SubItems(5).Text
+                cell_text = lvState.Items(i).SubItems(5).Text
                 ReDim Preserve se_date(i + 1)
-                se_date(i + 1) = Trim(error_message)
+                se_date(i + 1) = Trim(cell_text)
 
                 If (i + 1) > 0 Then
                     For x = 1 To i 'Cycle through array of begin and end dates to check for inclusion of new range.  
@@ -807,10 +807,10 @@ ReportErr:
 
         'Last, check to see if 53er is selected before 1/1/06.
         For i = 0 To lvState.Items.Count - 1
-            error_message = lvState.Items.Item(i).SubItems(1).Text
+            cell_text = lvState.Items.Item(i).SubItems(1).Text
             ' Any model text containing "53" counts. This check runs even when earlier checks
             ' failed; an unparsable begin date here raises and goes to lbl_error.
-            If InStr(error_message, "53") <> 0 Then
+            If InStr(cell_text, "53") <> 0 Then
                 locSDate = Trim(lvState.Items.Item(i).SubItems(4).Text)
                 If CDate(locSDate) < CDate("01/01/2006") Then
                     msg_count = msg_count + 1
