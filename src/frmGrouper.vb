@@ -676,8 +676,8 @@ ReportErr:
     ''' where changes were made, the question to save was answered Yes.
     ''' </summary>
     Function Save_Check(Optional ByRef notCancel As Boolean = False) As Boolean
-        Dim re_date() As String = Nothing
-        Dim se_date() As String = Nothing
+        Dim begin_dates() As String = Nothing
+        Dim end_dates() As String = Nothing
         Dim show() As String = Nothing
         Dim newrecord As Boolean
 
@@ -760,29 +760,29 @@ ReportErr:
         If msg_count = 0 Then
             For i = 0 To lvState.Items.Count - 1
                 cell_text = lvState.Items(i).SubItems(4).Text   'Then check the beginning and ending dates and measure them against included records
-                ' re_date and se_date are 1-based: row i is stored at i + 1, and each row is
-                ' compared with all earlier rows x = 1 to i.
-                ReDim Preserve re_date(i + 1)
-                re_date(i + 1) = Trim(cell_text)
+                ' begin_dates and end_dates are 1-based: row i is stored at i + 1, and each row
+                ' is compared with all earlier rows x = 1 to i.
+                ReDim Preserve begin_dates(i + 1)
+                begin_dates(i + 1) = Trim(cell_text)
 
                 cell_text = lvState.Items(i).SubItems(5).Text
-                ReDim Preserve se_date(i + 1)
-                se_date(i + 1) = Trim(cell_text)
+                ReDim Preserve end_dates(i + 1)
+                end_dates(i + 1) = Trim(cell_text)
 
                 If (i + 1) > 0 Then
                     For x = 1 To i 'Cycle through array of begin and end dates to check for inclusion of new range.  
                         ' Flags the new row when its begin or its end falls inside an earlier
                         ' range, ends included. Example: earlier 01/01/1998-12/31/2005 and new
                         ' 01/01/2006-12/31/9999 pass; a new begin of 12/31/2005 fails.
-                        If (CDate(re_date(i + 1)) >= CDate(re_date(x)) And CDate(re_date(i + 1)) <= CDate(se_date(x))) Then
+                        If (CDate(begin_dates(i + 1)) >= CDate(begin_dates(x)) And CDate(begin_dates(i + 1)) <= CDate(end_dates(x))) Then
                             msg_count = msg_count + 1
                             ReDim Preserve show(msg_count)
-                            show(msg_count) = "A begin date (" & re_date(i + 1) & ") cannot be within the date range of another grouper record (" & re_date(x) & " - " & se_date(x) & ")."
+                            show(msg_count) = "A begin date (" & begin_dates(i + 1) & ") cannot be within the date range of another grouper record (" & begin_dates(x) & " - " & end_dates(x) & ")."
                         End If
-                        If (CDate(se_date(i + 1)) >= CDate(re_date(x)) And CDate(se_date(i + 1)) <= CDate(se_date(x))) Then
+                        If (CDate(end_dates(i + 1)) >= CDate(begin_dates(x)) And CDate(end_dates(i + 1)) <= CDate(end_dates(x))) Then
                             msg_count = msg_count + 1
                             ReDim Preserve show(msg_count)
-                            show(msg_count) = "An end date (" & se_date(i + 1) & ") cannot be within the date range of another grouper record (" & re_date(x) & " - " & se_date(x) & ")."
+                            show(msg_count) = "An end date (" & end_dates(i + 1) & ") cannot be within the date range of another grouper record (" & begin_dates(x) & " - " & end_dates(x) & ")."
                         End If
                     Next x
                 End If
@@ -790,16 +790,16 @@ ReportErr:
             ' Every end date other than 12/31/9999 must be followed by a range beginning the next
             ' day. Example: an end of 12/31/2005 needs some row beginning 01/01/2006, otherwise
             ' 01/01/2006 is reported as the first uncovered day.
-            For i = 1 To UBound(se_date)
-                If CDate(se_date(i)) <> CDate("12/31/9999") Then
+            For i = 1 To UBound(end_dates)
+                If CDate(end_dates(i)) <> CDate("12/31/9999") Then
                     newrecord = True
-                    For x = 1 To UBound(re_date)
-                        If DateAdd("d", 1, CDate(se_date(i))) = CDate(re_date(x)) Then newrecord = False : Exit For
+                    For x = 1 To UBound(begin_dates)
+                        If DateAdd("d", 1, CDate(end_dates(i))) = CDate(begin_dates(x)) Then newrecord = False : Exit For
                     Next x
                     If newrecord = True Then
                         msg_count = msg_count + 1
                         ReDim Preserve show(msg_count)
-                        show(msg_count) = "The grouper has not been configured for all applicable date ranges, e.g. " & Format(DateAdd("d", 1, CDate(se_date(i))), "MM/dd/yyyy")
+                        show(msg_count) = "The grouper has not been configured for all applicable date ranges, e.g. " & Format(DateAdd("d", 1, CDate(end_dates(i))), "MM/dd/yyyy")
                     End If
                 End If
             Next
