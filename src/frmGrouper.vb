@@ -54,8 +54,6 @@ Public Class frmGrouper
     Function TransactionExecute(ByVal theconnect As String, ByVal theSQL As String) As Boolean
         'Used for methods with no output.  Executes database updates, appends, deletes,
         'and creates.
-        Dim theSQLstring As String
-        Dim numrecs As Integer
         Dim theconn As System.Data.OleDb.OleDbConnection = _
                         New System.Data.OleDb.OleDbConnection(theconnect)
         Dim thecommand As New System.Data.OleDb.OleDbCommand
@@ -65,11 +63,10 @@ Public Class frmGrouper
         On Error GoTo ReportErr
 
         thecommand.Connection = theconn
-        theSQLstring = theSQL
-        thecommand.CommandText = theSQLstring
+        thecommand.CommandText = theSQL
         thecommand.Connection.Open()
 
-        numrecs = thecommand.ExecuteNonQuery()
+        thecommand.ExecuteNonQuery()
 
         theconn.Close()
         thecommand.Dispose()
