@@ -334,22 +334,16 @@ ReportErr:
             lvMedicare.SelectedItems.Item(0).EnsureVisible()
 
             Dim rugmodel As String
-            Dim selectstring As String
 
             rugmodel = lvMedicare.SelectedItems(0).SubItems(1).Text  'get the model
-
-            selectstring = Nothing
 
             Select Case Trim(rugmodel)  'figure out which model def to use to look up cmi set
                 Case "53 Group"
                     rb53Medicare.Checked = True
-                    selectstring = "53"
                 Case "44 Group"
                     rb44Medicare.Checked = True
-                    selectstring = "44"
                 Case "34 Group"
                     rb34Medicare.Checked = True
-                    selectstring = "34"
             End Select
 
             Dim calcmeth As String
@@ -377,22 +371,16 @@ ReportErr:
             lvState.SelectedItems.Item(0).EnsureVisible()
 
             Dim rugmodel As String
-            Dim selectstring As String
 
             rugmodel = lvState.SelectedItems(0).SubItems(1).Text  'get the model
-
-            selectstring = Nothing
 
             Select Case Trim(rugmodel)
                 Case "53 Group"
                     rb53State.Checked = True
-                    selectstring = "53"
                 Case "44 Group"
                     rb44State.Checked = True
-                    selectstring = "44"
                 Case "34 Group"
                     rb34State.Checked = True
-                    selectstring = "34"
             End Select
 
             Dim calcmeth As String
